@@ -14,6 +14,7 @@ Public Class Form1
     Public Const MAPTYPE_STANDARD As Integer = 0
     Public Const MAPTYPE_DOWNLOADED As Integer = 1
     Private MapList As List(Of Map)
+    Delegate Sub UiCallback()
     ''' <summary>
     ''' Handles Shown rather than Load, so the window and its handle exist before the worker thread
     ''' calls Invoke on it.
