@@ -9,6 +9,9 @@ Public Class Form3
 
     Sub Load(_TargetPath As String, _EachMapFolder As Boolean, Maps As List(Of String))
         Button2.Visible = False
+        Button1.Text = "Abbrechen"
+        Button3.Visible = True
+        ProgressBar1.Value = 0
         TargetPath = _TargetPath
         MapList = Maps
         EachMapFolder = _EachMapFolder
@@ -29,7 +32,12 @@ Public Class Form3
 
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        Process.Start(TargetPath)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono's Process.Start opens no folder; xdg-open hands it to the desktop's file manager.
+            Process.Start("xdg-open", """" & TargetPath & """")
+        Else
+            Process.Start(TargetPath)
+        End If
     End Sub
 
     Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Shown
@@ -59,7 +67,7 @@ Public Class Form3
 
                 Dim p As New Process
                 p.StartInfo.FileName = fu
-                p.StartInfo.WorkingDirectory = Path & "\"
+                p.StartInfo.WorkingDirectory = Path
                 p.StartInfo.Arguments = """" & [Map] & """"
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 p.Start()
