@@ -37,11 +37,11 @@ Public Class Form1
 
         End If
         ' Counting first lets the bar's maximum cover both folders, e.g. 10 standard plus 5
-        ' downloaded files gives 15. GetFiles lists top-level files only.
-        For Each DefaultMap As String In System.IO.Directory.GetFiles(Maps)
+        ' downloaded files gives 15. GetFiles lists top-level files only; a missing folder adds none.
+        For Each DefaultMap As String In If(System.IO.Directory.Exists(Maps), System.IO.Directory.GetFiles(Maps), New String() {})
             TotalMaps += 1
         Next
-        For Each DefaultMap As String In System.IO.Directory.GetFiles(Downloadedmaps)
+        For Each DefaultMap As String In If(System.IO.Directory.Exists(Downloadedmaps), System.IO.Directory.GetFiles(Downloadedmaps), New String() {})
             TotalMaps += 1
         Next
         Invoke(New UiCallback(Sub()
@@ -49,7 +49,7 @@ Public Class Form1
                               End Sub))
 
 
-        For Each DefaultMap As String In System.IO.Directory.GetFiles(Maps)
+        For Each DefaultMap As String In If(System.IO.Directory.Exists(Maps), System.IO.Directory.GetFiles(Maps), New String() {})
             ' Invoke blocks until the UI thread has run the delegate, so the captured loop
             ' variable is still the current file.
             Invoke(New UiCallback(Sub()
@@ -68,7 +68,7 @@ Public Class Form1
                                   End Sub))
 
         Next
-        For Each DownloadedMap As String In System.IO.Directory.GetFiles(Downloadedmaps)
+        For Each DownloadedMap As String In If(System.IO.Directory.Exists(Downloadedmaps), System.IO.Directory.GetFiles(Downloadedmaps), New String() {})
             Invoke(New UiCallback(Sub()
                                       lStatus.Text = String.Format("Lade Map ({0}/{1}): {2}", ProgressBar1.Value, ProgressBar1.Maximum, System.IO.Path.GetFileName(DownloadedMap))
                                   End Sub))

@@ -6,9 +6,11 @@ Public Class Form3
     Dim TargetPath As String
     Dim MapList As List(Of String)
     Dim EachMapFolder As Boolean
+    Dim Cancelled As Boolean
 
     Sub Load(_TargetPath As String, _EachMapFolder As Boolean, Maps As List(Of String))
         Button2.Visible = False
+        Cancelled = False
         Button1.Text = "Abbrechen"
         Button3.Visible = True
         ProgressBar1.Value = 0
@@ -51,6 +53,7 @@ Public Class Form3
     Public Sub Extract()
 
         For Each [Map] As String In MapList
+            If Cancelled Then Exit Sub
             Try
                 Me.Invoke(New MethodInvoker(Sub()
                                                 Me.ProgressBar1.Increment(1)
@@ -72,18 +75,27 @@ Public Class Form3
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 p.Start()
                 p.WaitForExit()
+                p.Dispose()
                 Thread.Sleep(20)
                 File.Delete(fu)
-            Catch
+            Catch ex As Exception
+                MsgBox(String.Format("Fehler beim Extrahieren von {0}: {1}", [Map], ex.Message))
             End Try
 
         Next
+        If Cancelled Then Exit Sub
 
         Me.Invoke(New MethodInvoker(Sub()
                                         Button2.Visible = True
                                         Me.Button1.Text = "Schliessen"
                                         Me.Button3.Visible = False
                                     End Sub))
+    End Sub
+
+    ' Closing, by Abbrechen or the window's own button, stops Extract after the current map, before
+    ' it calls Invoke on the closed form.
+    Private Sub Form3_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Cancelled = True
     End Sub
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
