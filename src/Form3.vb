@@ -64,12 +64,12 @@ Public Class Form3
                 If EachMapFolder Then
                     Path = TargetPath & "\" & System.IO.Path.GetFileNameWithoutExtension([Map])
                 End If
-                Dim fu As String = Path & "\map_extract.exe"
+                Dim ExtractorPath As String = Path & "\map_extract.exe"
                 If Not Directory.Exists(Path) Then Directory.CreateDirectory(Path)
-                File.WriteAllBytes(fu, My.Resources.map_extract)
+                File.WriteAllBytes(ExtractorPath, My.Resources.map_extract)
 
                 Dim p As New Process
-                p.StartInfo.FileName = fu
+                p.StartInfo.FileName = ExtractorPath
                 p.StartInfo.WorkingDirectory = Path
                 p.StartInfo.Arguments = """" & [Map] & """"
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -77,7 +77,7 @@ Public Class Form3
                 p.WaitForExit()
                 p.Dispose()
                 Thread.Sleep(20)
-                File.Delete(fu)
+                File.Delete(ExtractorPath)
             Catch ex As Exception
                 MsgBox(String.Format("Fehler beim Extrahieren von {0}: {1}", [Map], ex.Message))
             End Try
