@@ -19,7 +19,7 @@ Public Class Form1
     ''' Handles Shown rather than Load, so the window and its handle exist before the worker thread
     ''' calls Invoke on it.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
 
         ' Scanning runs on a separate thread so the form stays responsive; every control access in
         ' LoadMaps goes through Invoke.

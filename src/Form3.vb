@@ -42,7 +42,7 @@ Public Class Form3
         End If
     End Sub
 
-    Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub Form3_Shown(sender As System.Object, e As System.EventArgs) Handles MyBase.Shown
         lStatus.Text = "Extrahiere Map 0 von " & MapList.Count
         Me.ProgressBar1.Maximum = MapList.Count
 
