@@ -41,7 +41,7 @@ Public Class Form1
         For Each DefaultMap As String In If(System.IO.Directory.Exists(Maps), System.IO.Directory.GetFiles(Maps), New String() {})
             TotalMaps += 1
         Next
-        For Each DefaultMap As String In If(System.IO.Directory.Exists(Downloadedmaps), System.IO.Directory.GetFiles(Downloadedmaps), New String() {})
+        For Each DownloadedMap As String In If(System.IO.Directory.Exists(Downloadedmaps), System.IO.Directory.GetFiles(Downloadedmaps), New String() {})
             TotalMaps += 1
         Next
         Invoke(New UiCallback(Sub()
