@@ -99,8 +99,7 @@ Public Class Form3
     End Sub
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
-        Dim allP As Process() = Process.GetProcesses()
-        For Each p As Process In allP
+        For Each p As Process In Process.GetProcesses()
             If p.ProcessName.Contains("map_extract") Then
                 p.Kill()
                 Exit Sub
